@@ -14,6 +14,14 @@ Partial Friend NotInheritable Class Settings
             Return defaultInstance
         End Get
     End Property
+
+    <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+     Global.System.Configuration.DefaultSettingValueAttribute("Data Source=Customers.db")>  _
+    Public ReadOnly Property ConnectionString() As String
+        Get
+            Return CType(Me("ConnectionString"), String)
+        End Get
+    End Property
 End Class
 
 Namespace My
