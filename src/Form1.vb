@@ -12,6 +12,7 @@ Public Class Form1
         Dim rep As New MyReportViewer(Me.InlineReportSlot1)
         rep.WindowState = FormWindowState.Maximized
         rep.ShowDialog()
+        rep.Dispose()
     End Sub
 
     Private Sub CustomersBO1_ParentFormLoading() Handles CustomersBO1.ParentFormLoading
