@@ -5,9 +5,8 @@ Imports PerpetuumSoft.Reporting.Components
 Public Class MyReportViewer
 
     Sub New(ByVal rb As IReportSource)
-        ' Add any initialization after the InitializeComponent() call.
         InitializeComponent()
-        ' Must follow InitializeComponent, which creates ReportViewer1.
+        ' Add any initialization after the InitializeComponent() call.
         Me.ReportViewer1.Source = rb
     End Sub
 
